@@ -96,23 +96,7 @@ Public Class frmMain
         End If
 
         appSettings.Checksum = Me.ChecksumMode
-        appSettings.Command1 = Command1.CommandText
-        appSettings.Command2 = Command2.CommandText
-        appSettings.Command3 = Command3.CommandText
-        appSettings.Command4 = Command4.CommandText
-        appSettings.Command5 = Command5.CommandText
-        appSettings.Command6 = Command6.CommandText
-        appSettings.Command7 = Command7.CommandText
-        appSettings.Command8 = Command8.CommandText
-
-        appSettings.CommandLabel1 = txtLabel1.Text
-        appSettings.CommandLabel2 = txtLabel2.Text
-        appSettings.CommandLabel3 = txtLabel3.Text
-        appSettings.CommandLabel4 = txtLabel4.Text
-        appSettings.CommandLabel5 = txtLabel5.Text
-        appSettings.CommandLabel6 = txtLabel6.Text
-        appSettings.CommandLabel7 = txtLabel7.Text
-        appSettings.CommandLabel8 = txtLabel8.Text
+        SaveCommandsToSettings()
 
         ' The file holds the application settings, a blank line, then the communicator settings.
         ' Load reads it back in this same order, so both sides must change together.
@@ -143,23 +127,7 @@ Public Class frmMain
             Me.MultiSend = appSettings.MultiSend
             tbtSendFreq.Text = appSettings.SendInterval.ToString()
 
-            Command1.CommandText = appSettings.Command1
-            Command2.CommandText = appSettings.Command2
-            Command3.CommandText = appSettings.Command3
-            Command4.CommandText = appSettings.Command4
-            Command5.CommandText = appSettings.Command5
-            Command6.CommandText = appSettings.Command6
-            Command7.CommandText = appSettings.Command7
-            Command8.CommandText = appSettings.Command8
-
-            txtLabel1.Text = appSettings.CommandLabel1
-            txtLabel2.Text = appSettings.CommandLabel2
-            txtLabel3.Text = appSettings.CommandLabel3
-            txtLabel4.Text = appSettings.CommandLabel4
-            txtLabel5.Text = appSettings.CommandLabel5
-            txtLabel6.Text = appSettings.CommandLabel6
-            txtLabel7.Text = appSettings.CommandLabel7
-            txtLabel8.Text = appSettings.CommandLabel8
+            LoadCommandsFromSettings()
 
             Me.ChecksumMode = appSettings.Checksum
         Else
@@ -191,6 +159,52 @@ Public Class frmMain
         For i As Integer = 0 To commands.Length - 1
             commands(i).CanSend = False
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Copies the eight command boxes and their labels into appSettings.
+    ''' </summary>
+    Private Sub SaveCommandsToSettings()
+        appSettings.Command1 = Command1.CommandText
+        appSettings.Command2 = Command2.CommandText
+        appSettings.Command3 = Command3.CommandText
+        appSettings.Command4 = Command4.CommandText
+        appSettings.Command5 = Command5.CommandText
+        appSettings.Command6 = Command6.CommandText
+        appSettings.Command7 = Command7.CommandText
+        appSettings.Command8 = Command8.CommandText
+
+        appSettings.CommandLabel1 = txtLabel1.Text
+        appSettings.CommandLabel2 = txtLabel2.Text
+        appSettings.CommandLabel3 = txtLabel3.Text
+        appSettings.CommandLabel4 = txtLabel4.Text
+        appSettings.CommandLabel5 = txtLabel5.Text
+        appSettings.CommandLabel6 = txtLabel6.Text
+        appSettings.CommandLabel7 = txtLabel7.Text
+        appSettings.CommandLabel8 = txtLabel8.Text
+    End Sub
+
+    ''' <summary>
+    ''' Fills the eight command boxes and their labels from appSettings.
+    ''' </summary>
+    Private Sub LoadCommandsFromSettings()
+        Command1.CommandText = appSettings.Command1
+        Command2.CommandText = appSettings.Command2
+        Command3.CommandText = appSettings.Command3
+        Command4.CommandText = appSettings.Command4
+        Command5.CommandText = appSettings.Command5
+        Command6.CommandText = appSettings.Command6
+        Command7.CommandText = appSettings.Command7
+        Command8.CommandText = appSettings.Command8
+
+        txtLabel1.Text = appSettings.CommandLabel1
+        txtLabel2.Text = appSettings.CommandLabel2
+        txtLabel3.Text = appSettings.CommandLabel3
+        txtLabel4.Text = appSettings.CommandLabel4
+        txtLabel5.Text = appSettings.CommandLabel5
+        txtLabel6.Text = appSettings.CommandLabel6
+        txtLabel7.Text = appSettings.CommandLabel7
+        txtLabel8.Text = appSettings.CommandLabel8
     End Sub
 
     Private Sub tmrResend_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrResend.Tick
@@ -272,14 +286,23 @@ Public Class frmMain
             sslConnected.Image = My.Resources.portClosed
 
             Me.tbnSerialPort.Enabled = True
+            ' A repeat cannot go on once the port has closed.
+            tmrResend.Enabled = False
         End If
 
         For i As Integer = 0 To commands.Length - 1
             commands(i).CanSend = comm.IsConnected
+            If Not comm.IsConnected Then commands(i).SendingStopped()
         Next
     End Sub
 
     Private Sub CommDataReceived(ByVal sender As System.Object, ByVal e As DataReceivedEventArgs)
+        ' The port raises this on its worker thread, so it is handed to the window's thread first.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New EventHandler(Of DataReceivedEventArgs)(AddressOf CommDataReceived), sender, e)
+            Return
+        End If
+
         ' The log is capped only here, dropping one oldest entry per received packet; transmitted
         ' packets are added without trimming.
         If sdlHistory.Items.Count > 10000 Then
@@ -463,6 +486,7 @@ Public Class frmMain
             Exit Sub
         End If
 
+        SaveCommandsToSettings()
         Using writer As New System.IO.StreamWriter(sfdSaveStuff.FileName)
             ' Written in the order tbnLoad reads it back: commands, then communicator settings,
             ' with no blank line between.
@@ -478,9 +502,12 @@ Public Class frmMain
         End If
 
         Using reader As New System.IO.StreamReader(ofdLoadCommands.FileName)
-            Dim commType As String = appSettings.ReadCommands(reader)
+            Dim commType As String = appSettings.ReadSettings(reader)
             ReadCommunicatorSettings(reader, commType)
         End Using
+
+        LoadCommandsFromSettings()
+        LoadToolTips()
     End Sub
 
 #End Region

@@ -78,6 +78,7 @@ Public Class frmSerialPortSettings
         If cmbData.SelectedItem IsNot Nothing Then
             port.DataBits = Int32.Parse(cmbData.SelectedItem.ToString)
         End If
+        port.DiscardNull = chkDiscard.Checked
         If rdoStop1.Checked Then
             port.StopBits = StopBits.One
         Else
