@@ -84,6 +84,8 @@ Public Class Command
     Private Sub btnChecksum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChecksum.Click
 
         Dim sevent As New ChecksumEventArgs(ParseString(txtCommand.Text.Trim))
+        ' A text that failed to parse gets no checksum.
+        If sevent.Data.Length = 0 AndAlso txtCommand.Text.Trim.Length > 0 Then Return
         RaiseEvent CalculateChecksum(Me, sevent)
         ' The checksum is appended as a separate two-digit hex token, so it is parsed as one more
         ' byte.
@@ -104,13 +106,14 @@ Public Class Command
 
         ' Each quoted run becomes space-separated hex, so "AB" becomes 41 42. The match is rerun
         ' after each Replace, because Replace changes every copy of that quoted text. Empty quotes
-        ' are not matched and later fail to parse.
+        ' are not matched and later fail to parse, as does a character above FF, whose code gives
+        ' a longer token.
         Dim m As Match = findQuotes.Match(textData)
         While m.Success
             Dim strText As String = m.Groups("string").Value
             Dim strHex As String = String.Empty
             For x As Integer = 0 To strText.Length - 1
-                strHex &= PadHex(Convert.ToByte(strText(x))) & " "
+                strHex &= AscW(strText(x)).ToString("X2") & " "
             Next
             strHex = strHex.TrimEnd
             textData = textData.Replace(m.Value, strHex)

@@ -27,9 +27,9 @@ Public Class SerialDataListBox
             itemText = "RX: " & Utils.GetDataString(item.Data)
         End If
 
-        ' Compares the whole state value, so a selected item that also carries other flags, such
-        ' as Focus, is drawn with the direction colours instead.
-        If e.State = DrawItemState.Selected Then
+        ' Tests the Selected flag alone, so a selected item that also carries other flags, such as
+        ' Focus, is still drawn as selected.
+        If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
             ' Alpha 127 gives a half-transparent fill in the item's own back colour.
             Using hoverBrush As New SolidBrush(Color.FromArgb(127, e.BackColor))
                 e.Graphics.FillRectangle(hoverBrush, e.Bounds)

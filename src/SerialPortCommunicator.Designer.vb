@@ -13,9 +13,11 @@ Partial Class SerialPortCommunicator
 				'Dispose serial port
 				Me.port.Dispose()
 
+				If components IsNot Nothing Then components.Dispose()
 			End If
 		End If
 		Me.disposedValue = True
+		MyBase.Dispose(disposing)
 
 	End Sub
 

@@ -65,28 +65,34 @@ Partial Public Class SerialPortCommunicator
 			'If serial port is already closed, then exit
 			If Not Me.port.IsOpen Then Return
 
-			'Check if there is any data
-			If Me.port.BytesToRead = 0 Then Return
+			' Disconnect can close the port on another thread after the check above; BytesToRead
+			' and Read then throw, and there is nothing left to read.
+			Try
+				'Check if there is any data
+				If Me.port.BytesToRead = 0 Then Return
 
-			'Read all data into byte array
-			Dim data(Me.port.BytesToRead - 1) As Byte
-			' Read can return fewer bytes than BytesToRead reported, so the buffer is trimmed to
-			' the count actually read. For example, if 10 bytes were reported and 7 read, a 7-byte
-			' array is raised.
-			Dim dataReceived As Integer = Me.port.Read(data, 0, data.Length)
+				'Read all data into byte array
+				Dim data(Me.port.BytesToRead - 1) As Byte
+				' Read can return fewer bytes than BytesToRead reported, so the buffer is trimmed to
+				' the count actually read. For example, if 10 bytes were reported and 7 read, a 7-byte
+				' array is raised.
+				Dim dataReceived As Integer = Me.port.Read(data, 0, data.Length)
 
-			'Make sure all data was read
-			If dataReceived <> data.Length Then
+				'Make sure all data was read
+				If dataReceived <> data.Length Then
 
-				'Resize buffer and copy data into it
-				Dim buffer(dataReceived - 1) As Byte
-				Array.Copy(data, 0, buffer, 0, buffer.Length)
-				data = buffer
+					'Resize buffer and copy data into it
+					Dim buffer(dataReceived - 1) As Byte
+					Array.Copy(data, 0, buffer, 0, buffer.Length)
+					data = buffer
 
-			End If
+				End If
 
-			'Raise event with data
-			RaiseEvent DataReceived(Me, New DataReceivedEventArgs(data))
+				'Raise event with data
+				RaiseEvent DataReceived(Me, New DataReceivedEventArgs(data))
+			Catch ex As InvalidOperationException
+				Return
+			End Try
 
 		End If
 	End Sub
@@ -166,6 +172,7 @@ Partial Public Class SerialPortCommunicator
 
 				'Split into key and value
 				Dim split As String() = line.Split("="c)
+				If split.Length < 2 Then Continue While 'skip lines without a value
 				' Keys are matched without regard to case and unknown keys are skipped. The key
 				' names match those written by WriteSettings.
 				Dim value As String = split(1)
@@ -174,12 +181,15 @@ Partial Public Class SerialPortCommunicator
 				Select Case split(0).ToLower()
 
 					Case "port"
-						Me.port.PortName = value : Exit Select
+						' An open port keeps its name; it cannot be changed until the port closes.
+						If Not Me.port.IsOpen Then Me.port.PortName = value
+						Exit Select
 
 					Case "baudrate"
-						' VB passes the property through a temporary and assigns the result back
-						' to BaudRate.
-						Integer.TryParse(value, Me.port.BaudRate) : Exit Select
+						' A value that is not a number keeps the current setting.
+						Dim baudRate As Integer
+						If Integer.TryParse(value, baudRate) Then Me.port.BaudRate = baudRate
+						Exit Select
 
 					Case "parity"
 						Try
@@ -193,7 +203,9 @@ Partial Public Class SerialPortCommunicator
 						Exit Select
 
 					Case "databits"
-						Integer.TryParse(value, Me.port.DataBits) : Exit Select
+						Dim dataBits As Integer
+						If Integer.TryParse(value, dataBits) Then Me.port.DataBits = dataBits
+						Exit Select
 
 					Case "stopbits"
 						Try
@@ -268,16 +280,17 @@ Partial Public Class SerialPortCommunicator
 	''' </summary>
 	Public Sub ShowConfigurationForm() Implements ICommunicator.ShowConfigurationForm
 		'Create configuration form
-		Dim form As New frmSerialPortSettings()
+		Using form As New frmSerialPortSettings()
 
-		'Copy settings from port to configuration form
-		form.ReadPortSettings(Me.port)
+			'Copy settings from port to configuration form
+			form.ReadPortSettings(Me.port)
 
-		'Display configuration form
-		If form.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return
+			'Display configuration form
+			If form.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return
 
-		'Copy settings from configuration form to port
-		form.UpdatePort(Me.port)
+			'Copy settings from configuration form to port
+			form.UpdatePort(Me.port)
+		End Using
 
 		'Update status bar panels
 		Me.UpdatePanels()
@@ -457,6 +470,8 @@ Partial Public Class SerialPortCommunicator
 		Dim ports() As String = SerialPort.GetPortNames()
 		For Each item As String In ports
 			Dim portItem As New ToolStripMenuItem(item)
+			' As in the port settings, the port cannot be changed while it is open.
+			portItem.Enabled = Not Me.port.IsOpen
 			AddHandler portItem.Click, AddressOf Me.cmiPortClick
 			Me.cmuPort.Items.Add(portItem)
 		Next

@@ -209,12 +209,12 @@ Public Class Settings
 	''' <returns>Returns next section title if read was terminated by encountering new section</returns>
 	Public Function ReadSettings(ByVal reader As StreamReader) As String
 		' Starts as Nothing, so the inner loop first skips any lines before the first
-		' bracketed header.
+		' bracketed header; with no header at all, the stream ends and Nothing is returned.
 		Dim section As String 'current section
 		Dim s As String
 		While Not reader.EndOfStream
-			While String.IsNullOrEmpty(section)
-				s = reader.ReadLine()
+			While String.IsNullOrEmpty(section) AndAlso Not reader.EndOfStream
+				s = reader.ReadLine().Trim()
 				If s.StartsWith("[") AndAlso s.EndsWith("]") Then
 					' Names are lowercased so headers match regardless of case, e.g.
 					' "[Commands]" becomes "commands".
@@ -256,7 +256,8 @@ Public Class Settings
 			' A header ends this section; its title comes back without brackets and in its
 			' original case.
 			If s.StartsWith("[") AndAlso s.EndsWith("]") Then Return s.Substring(1, s.Length - 2)
-			Dim values() As String = s.Split("="c)
+			' Only the first "=" splits, so a value may hold "=" itself.
+			Dim values() As String = s.Split(New Char() {"="c}, 2)
 			' A line without "=" sets its key to an empty string.
 			If values.Length >= 2 Then
 				s = values(1)
@@ -347,6 +348,7 @@ Public Class Settings
 			If String.IsNullOrEmpty(s) Then Continue While 'skip empty lines
 			If s.StartsWith("[") AndAlso s.EndsWith("]") Then Return s.Substring(1, s.Length - 2)
 			Dim values() As String = s.Split("="c)
+			If values.Length < 2 Then Continue While 'skip lines without a value
 			s = values(1)
 			Select Case values(0).ToLower()
 				Case "multisend"

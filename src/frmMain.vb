@@ -126,6 +126,7 @@ Public Class frmMain
 
             Me.MultiSend = appSettings.MultiSend
             tbtSendFreq.Text = appSettings.SendInterval.ToString()
+            tbtSendFreq_Click(tbtSendFreq, EventArgs.Empty)
 
             LoadCommandsFromSettings()
 
@@ -221,7 +222,7 @@ Public Class frmMain
 
     ''' <summary>
     ''' Returns whatever the communicator read after its own section, which the callers here ignore.
-    ''' commType must not be Nothing, since it is lowered before matching.
+    ''' commType is Nothing when the file has no section after the application's own.
     ''' </summary>
     Private Function ReadCommunicatorSettings(ByVal reader As System.IO.StreamReader, ByVal commType As String) As String
         If comm IsNot Nothing Then
@@ -234,7 +235,7 @@ Public Class frmMain
 
         ' Matching ignores case. Only "serial port" is recognised, and any other value keeps the
         ' current communicator.
-        Select Case commType.ToLower()
+        Select Case LCase(commType)
             Case "serial port"
                 ' An existing serial communicator is kept and has its settings overwritten in
                 ' place.
@@ -356,7 +357,8 @@ Public Class frmMain
             ' The timer re-sends this array until StopSending clears it or repeat mode is turned
             ' off.
             resendData = e.Data
-            ' Start uses the timer's current Interval, which is only changed in tbtSendFreq_Click.
+            ' Start uses the timer's current Interval, which is only changed in tbtSendFreq_Click,
+            ' also run at start-up for the saved interval.
             tmrResend.Start()
         End If
 

@@ -18,7 +18,8 @@ Public Class frmSerialPortSettings
     Public Sub ReadPortSettings(ByVal port As SerialPort)
         ' update fields
         If port Is Nothing Then Return
-        Dim index As Integer = cmbPort.FindString(port.PortName)
+        ' The whole name must match, so "COM1" does not find "COM10".
+        Dim index As Integer = cmbPort.FindStringExact(port.PortName)
         ' A match at index 0 and no match both select item 0.
         If index > 0 Then
             cmbPort.SelectedIndex = index

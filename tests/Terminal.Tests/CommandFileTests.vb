@@ -48,7 +48,10 @@ Public Class CommandFileTests
                               Member(Of ToolStripButton)(window, "tbnSaveCommands").PerformClick()
                           End Using
 
-                          Using window As frmMain = StartMainWindow()
+                          Using loopback As New Loopback(), window As frmMain = StartMainWindow()
+                              ' Loading while the port is open keeps the open port's name.
+                              Port(window).PortName = loopback.PortName
+                              Member(Of Button)(window, "btnOpenPort").PerformClick()
                               Member(Of Command)(window, "Command1").CommandText = "FF"
                               AnswerFileDialog(saved)
                               Member(Of ToolStripButton)(window, "tbnLoad").PerformClick()
@@ -59,6 +62,7 @@ Public Class CommandFileTests
                               Assert.Equal("""AB"" 0D", command.CommandText)
                               Assert.Equal("Hello", Member(Of TextBox)(window, "txtLabel7").Text)
                               Assert.Equal("Hello", Member(Of ToolTip)(command, "ttpButtons").GetToolTip(Member(Of TextBox)(command, "txtCommand")))
+                              Assert.Equal(loopback.PortName, Port(window).PortName)
                               Assert.Equal(57600, Port(window).BaudRate)
                               Assert.Equal(Handshake.RequestToSend, Port(window).Handshake)
                               Dim bar As StatusStrip = Member(Of StatusStrip)(window, "ssPortInfo")

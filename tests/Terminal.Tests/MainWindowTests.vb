@@ -51,6 +51,12 @@ Public Class MainWindowTests
                               Member(Of Button)(command, "btnChecksum").PerformClick()
                               Assert.Contains("Input String Error", shown())
                               Assert.Contains("Byte 1(0x41) could not be converted", shown())
+
+                              ' A quoted character above FF is an input error too.
+                              Member(Of TextBox)(command, "txtCommand").Text = """A" & ChrW(&H20AC) & """"
+                              shown = AnswerMessageBox()
+                              Member(Of Button)(command, "btnChecksum").PerformClick()
+                              Assert.Contains("Byte 1(20AC) could not be converted", shown())
                           End Using
                       End Sub)
     End Sub
@@ -209,6 +215,7 @@ Public Class MainWindowTests
                           Using window As frmMain = StartMainWindow()
                               Member(Of Command)(window, "Command1").CommandText = "41 42 0D"
                               Member(Of Command)(window, "Command8").CommandText = """AB"""
+                              Member(Of Command)(window, "Command2").CommandText = """a=b"" 0D"
                               Member(Of TextBox)(window, "txtLabel1").Text = "Ping"
                               Member(Of ToolStripButton)(window, "tbnMultiSend").PerformClick()
                               Member(Of ToolStripTextBox)(window, "tbtSendFreq").Text = "250"
@@ -230,9 +237,11 @@ Public Class MainWindowTests
                           Using window As frmMain = StartMainWindow(keepSettingsFile:=True)
                               Assert.Equal("41 42 0D", Member(Of Command)(window, "Command1").CommandText)
                               Assert.Equal("""AB""", Member(Of Command)(window, "Command8").CommandText)
+                              Assert.Equal("""a=b"" 0D", Member(Of Command)(window, "Command2").CommandText)
                               Assert.Equal("Ping", Member(Of TextBox)(window, "txtLabel1").Text)
                               Assert.True(Member(Of Boolean)(window, "MultiSend"))
                               Assert.Equal("250", Member(Of ToolStripTextBox)(window, "tbtSendFreq").Text)
+                              Assert.Equal(250, Member(Of Timer)(window, "tmrResend").Interval)
                               Assert.Equal(Checksum.StraightAdd, Member(Of Checksum)(window, "ChecksumMode"))
                               Dim settings As Settings = Member(Of Settings)(window, "appSettings")
                               Assert.True(settings.DisplayTime)

@@ -24,6 +24,7 @@ Public Class PortTests
         RunOnUiThread(Sub()
                           Using loopback As New Loopback(), window As frmMain = StartOnLoopback(loopback)
                               Dim button As Button = Member(Of Button)(window, "btnOpenPort")
+                              Dim bar As StatusStrip = Member(Of StatusStrip)(window, "ssPortInfo")
                               Dim status As ToolStripStatusLabel = Member(Of ToolStripStatusLabel)(window, "sslConnected")
                               Dim command As Command = Member(Of Command)(window, "Command5")
 
@@ -32,6 +33,10 @@ Public Class PortTests
                               Assert.Equal("Port Open", status.Text)
                               Assert.True(command.CanSend)
                               Assert.False(Member(Of ToolStripButton)(window, "tbnSerialPort").Enabled)
+                              ' Nor can a port be chosen from the status bar's port menu.
+                              CallProtected(bar.Items(0), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0))
+                              CallProtected(bar.ContextMenuStrip, "OnOpening", New ComponentModel.CancelEventArgs())
+                              Assert.All(bar.ContextMenuStrip.Items.Cast(Of ToolStripItem)(), Sub(i) Assert.False(i.Enabled))
 
                               button.PerformClick()
                               Assert.Equal("Open Port", button.Text)
@@ -157,13 +162,18 @@ Public Class PortTests
         RunOnUiThread(Sub()
                           Using window As frmMain = StartMainWindow()
                               Dim chosenPort As String = Nothing
+                              Dim preselected As String = Nothing
+                              Port(window).PortName = "/dev/ttyUSB1"
                               AnswerNext(Function(f) TypeOf f Is frmSerialPortSettings,
                                          Sub(f)
                                              Dim ports As ComboBox = Member(Of ComboBox)(f, "cmbPort")
-                                             If ports.Items.Count > 0 Then
-                                                 ports.SelectedIndex = ports.Items.Count - 1
-                                                 chosenPort = CStr(ports.SelectedItem)
-                                             End If
+                                             ' The port's own name is chosen, not a longer one listed before it.
+                                             ports.Items.Clear()
+                                             ports.Items.AddRange(New Object() {"/dev/ttyUSB10", "/dev/ttyUSB1"})
+                                             DirectCast(f, frmSerialPortSettings).ReadPortSettings(Port(window))
+                                             preselected = CStr(ports.SelectedItem)
+                                             ports.SelectedIndex = 0
+                                             chosenPort = CStr(ports.SelectedItem)
                                              Member(Of ComboBox)(f, "cmbBaud").SelectedItem = "57600 "
                                              Member(Of ComboBox)(f, "cmbParity").SelectedItem = "Odd"
                                              Member(Of ComboBox)(f, "cmbData").SelectedItem = "7"
@@ -175,8 +185,9 @@ Public Class PortTests
                                          End Sub)
                               Member(Of ToolStripButton)(window, "tbnSerialPort").PerformClick()
 
+                              Assert.Equal("/dev/ttyUSB1", preselected)
                               Dim serial As SerialPort = Port(window)
-                              If chosenPort IsNot Nothing Then Assert.Equal(chosenPort, serial.PortName)
+                              Assert.Equal(chosenPort, serial.PortName)
                               Assert.Equal(57600, serial.BaudRate)
                               Assert.Equal(Parity.Odd, serial.Parity)
                               Assert.Equal(7, serial.DataBits)

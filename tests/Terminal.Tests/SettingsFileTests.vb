@@ -16,6 +16,7 @@ Public Class SettingsFileTests
             "Unknown=1",
             "",
             "[Other Settings]",
+            "MultiSend",
             "SendInterval=x",
             "Checksum=StraightAdd",
             "Checksum=bogus",
@@ -32,6 +33,20 @@ Public Class SettingsFileTests
         Assert.Equal("", settings.CommandLabel4)
         Assert.Equal(0, settings.SendInterval)
         Assert.Equal(Checksum.StraightAdd, settings.Checksum)
+    End Sub
+
+    <Fact>
+    Public Sub StartReadsAFileWithNoHeaderOrAHeaderWithTrailingSpaces()
+        RunOnUiThread(Sub()
+                          File.WriteAllText(SettingsPath, "Command1=41" & vbCrLf)
+                          Using window As frmMain = StartMainWindow(keepSettingsFile:=True)
+                              Assert.Equal(7, Member(Of StatusStrip)(window, "ssPortInfo").Items.Count)
+                          End Using
+                          File.WriteAllText(SettingsPath, "[Commands]  " & vbCrLf & "Command1=42" & vbCrLf)
+                          Using window As frmMain = StartMainWindow(keepSettingsFile:=True)
+                              Assert.Equal("42", Member(Of Command)(window, "Command1").CommandText)
+                          End Using
+                      End Sub)
     End Sub
 
 End Class
