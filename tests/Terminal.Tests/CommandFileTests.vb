@@ -48,9 +48,8 @@ Public Class CommandFileTests
                               Member(Of ToolStripButton)(window, "tbnSaveCommands").PerformClick()
                           End Using
 
-                          Using loopback As New Loopback(), window As frmMain = StartMainWindow()
+                          Using loopback As New Loopback(), window As frmMain = StartOnLoopback(loopback)
                               ' Loading while the port is open keeps the open port's name.
-                              Port(window).PortName = loopback.PortName
                               Member(Of Button)(window, "btnOpenPort").PerformClick()
                               Member(Of Command)(window, "Command1").CommandText = "FF"
                               AnswerFileDialog(saved)

@@ -7,12 +7,6 @@ Imports Terminal
 ''' </summary>
 Public Class PortTests
 
-    Private Shared Function StartOnLoopback(ByVal loopback As Loopback) As frmMain
-        Dim window As frmMain = StartMainWindow()
-        Port(window).PortName = loopback.PortName
-        Return window
-    End Function
-
     Private Shared Sub SendFrom(ByVal window As frmMain, ByVal commandName As String, ByVal text As String)
         Dim command As Command = Member(Of Command)(window, commandName)
         command.CommandText = text

@@ -171,6 +171,15 @@ Public Module Ui
         Return Path.Combine(folder, "saved" & extension)
     End Function
 
+    ''' <summary>
+    ''' Starts the main window with its port set to the loopback.
+    ''' </summary>
+    Public Function StartOnLoopback(ByVal loopback As Loopback) As Terminal.frmMain
+        Dim window As Terminal.frmMain = StartMainWindow()
+        Port(window).PortName = loopback.PortName
+        Return window
+    End Function
+
     Public Function Port(ByVal window As Terminal.frmMain) As System.IO.Ports.SerialPort
         Return Member(Of System.IO.Ports.SerialPort)(Member(Of Object)(window, "comm"), "port")
     End Function
