@@ -31,8 +31,8 @@ Public Class SerialDataListBox
         ' Focus, is still drawn as selected.
         If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
             ' Alpha 127 gives a half-transparent fill in the item's own back colour.
-            Using hoverBrush As New SolidBrush(Color.FromArgb(127, e.BackColor))
-                e.Graphics.FillRectangle(hoverBrush, e.Bounds)
+            Using selectedBrush As New SolidBrush(Color.FromArgb(127, e.BackColor))
+                e.Graphics.FillRectangle(selectedBrush, e.Bounds)
             End Using
             Using textBrush As New SolidBrush(SystemColors.HighlightText)
                 e.Graphics.DrawString(itemText, e.Font, textBrush, e.Bounds.X, e.Bounds.Y)
