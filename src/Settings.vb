@@ -18,7 +18,7 @@ Public Class Settings
 	Private Shared cmdLbl6 As String
 	Private Shared cmdLbl7 As String
 	Private Shared cmdLbl8 As String
-	Private Shared send As Boolean
+	Private Shared _multiSend As Boolean
 	Private Shared interval As Integer
 	Private Shared checkMode As Checksum
 	Private Shared _autoClearLog As Boolean
@@ -155,10 +155,10 @@ Public Class Settings
 	End Property
 	Public Property MultiSend() As Boolean
 		Get
-			Return send
+			Return _multiSend
 		End Get
 		Set(ByVal value As Boolean)
-			send = value
+			_multiSend = value
 		End Set
 	End Property
 	Public Property SendInterval() As Integer
