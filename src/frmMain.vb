@@ -318,7 +318,7 @@ Public Class frmMain
             ' Both results come from the low byte of the total. For a total of 4660 (0x1234) the
             ' low byte is 52, so 2's complement gives 256 - 52 = 204 (0xCC). The outer Mod turns a
             ' low byte of 0 into 0 rather than 256, which would not fit in a Byte.
-            e.Checksum = CType(((256I - CInt(e.Total Mod 256I)) Mod 256I), Byte)
+            e.Checksum = CType(((256I - (e.Total Mod 256I)) Mod 256I), Byte)
         Else
             ' For the same total of 4660 this gives 52.
             e.Checksum = CType(e.Total Mod 256I, Byte)
